@@ -143,12 +143,12 @@ Public Class Form1
                                     If inButs > -1 Then
                                         If theEnzyme.thesite.Substring(inButs, 1).ToUpper <> "N" Then
                                             theResuLT = True
-                                            theres &= (Space(TheGroups(X).Index) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
+                                            theres &= (Space(Y) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                         Else
-                                            withoutres &= (Space(TheGroups(X).Index) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
+                                            withoutres &= (Space(Y) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                         End If
                                     Else
-                                        withoutres &= (Space(TheGroups(X).Index) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
+                                        withoutres &= (Space(Y) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                     End If
                                 End If
                             Next
@@ -162,7 +162,7 @@ Public Class Form1
             ' searches the reverse-complement strand with reg2.
             If theEnzyme.thesite2 <> "" Then
                 tester = New System.Text.RegularExpressions.Regex(theEnzyme.thereg2)
-                tester2 = New System.Text.RegularExpressions.Regex(theEnzyme.thereg, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                tester2 = New System.Text.RegularExpressions.Regex(theEnzyme.thereg2, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                 'Loop through sequence 
                 theMatches = tester.Matches(Locked)
                 If theMatches.Count > 0 Then
@@ -190,14 +190,14 @@ Public Class Form1
                                     If tester2.Matches(Locked.Substring(Y, evenMs)).Count > 0 Then
                                         inButs = Locked.Substring(Y, evenMs).IndexOfAny(bases)
                                         If inButs > -1 Then
-                                            If theEnzyme.thesite.Substring(inButs, 1).ToUpper <> "N" Then
+                                            If theEnzyme.thesite2.Substring(inButs, 1).ToUpper <> "N" Then
                                                 theResuLT = True
-                                                theres &= (Space(TheGroups(X).Index) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
+                                                theres &= (Space(Y) + theEnzyme.thesite2).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                             Else
-                                                withoutres &= (Space(TheGroups(X).Index) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
+                                                withoutres &= (Space(Y) + theEnzyme.thesite2).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                             End If
                                         Else
-                                            withoutres &= (Space(TheGroups(X).Index) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
+                                            withoutres &= (Space(Y) + theEnzyme.thesite2).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                         End If
                                     End If
                                 Next

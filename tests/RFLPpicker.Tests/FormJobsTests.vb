@@ -126,4 +126,21 @@ Public Class FormJobsTests
                      Assert.DoesNotContain("HindIII", result)
                  End Sub)
     End Sub
+
+    <Fact>
+    Public Sub OverlappingSitesAreDrawnWhereTheyStartOnBothStrands()
+        WithForm(Sub(form)
+                     ' The second reverse-strand BsaXI site starts inside the first and covers K.
+                     Dim result As String = Submit(form, "ggagggagcgtccKtaaaa")
+                     Assert.Contains(SiteLine(4, "GGAGNNNNNGT", 19, "BsaXI (f)"), VariantPart(result))
+                     Assert.Contains(SiteLine(0, "GGAGNNNNNGT", 19, "BsaXI (f)"), OtherPart(result))
+
+                     form.btnDatatest2.PerformClick()
+                     form.btnSubmit.PerformClick()
+                     result = form.txtresult.Text
+                     Assert.Contains(SiteLine(5, "GAYNNNNNVTC", 47, "Check - Hin4I (f)"), VariantPart(result))
+                     Assert.Contains(SiteLine(9, "GAYNNNNNVTC", 47, "Check - Hin4I (f)") &
+                                     SiteLine(9, "GABNNNNNRTC", 47, "Check - Hin4I (f)"), OtherPart(result))
+                 End Sub)
+    End Sub
 End Class
