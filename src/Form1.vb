@@ -111,7 +111,7 @@ Public Class Form1
                             ' the variant list.
                             If theEnzyme.thesite.Substring(inButs, 1).ToUpper <> "N" Then
                                 theResuLT = True
-                                ' Draws the site under the sequence, starting at its match column.
+                                ' Draws the site above the sequence, starting at its match column.
                                 ' The line is padded to the sequence length so the tab and names
                                 ' start at the same column on every line. This relies on the
                                 ' Courier New output box and on WordWrap being off.
