@@ -45,16 +45,15 @@ Public Class Form1
     End Function
 
     Public Function test(ByVal seq As String) As String
-        Dim overlap As Boolean = True
         Dim tester As System.Text.RegularExpressions.Regex
         Dim tester2 As System.Text.RegularExpressions.Regex
         Dim theMatch As System.Text.RegularExpressions.Match
         Dim theMatches As System.Text.RegularExpressions.MatchCollection
         Dim TheGroups As System.Text.RegularExpressions.GroupCollection
-        Dim Y, X, evenMs As Integer
-        Dim theResuLT As Boolean
-        Dim inButs As Integer
-        Dim theres, withoutres, overlapres, Result As String
+        Dim Y, X, matchLength As Integer
+        Dim cutsVariant As Boolean
+        Dim variantOffset As Integer
+        Dim theres, withoutres, Result As String
 
         Dim theEnzyme As resite
         Dim theEnzymes As Microsoft.VisualBasic.Collection
@@ -64,8 +63,8 @@ Public Class Form1
         ' The patterns are lower case and tester is case-sensitive, so all matching runs on this
         ' lower-cased copy. seq itself is used only for its length and for the upper-case echo at
         ' the end; both strings have the same length, so match indexes apply to either.
-        Dim Locked As String = seq.ToLower
-        Dim LengthV As Integer
+        Dim lowerSeq As String = seq.ToLower
+        Dim seqLength As Integer
         ' seq has already been through CleanUp, so input holding no letters at all, such as digits
         ' only, also returns here.
         If seq = "" Then
@@ -74,7 +73,7 @@ Public Class Form1
 
         ' Only the two-allele codes mark a variant. A sequence whose only ambiguous letters are B,
         ' D, H, V or N is turned away here.
-        If Not (Locked.IndexOfAny(bases) >= 0) Then
+        If Not (lowerSeq.IndexOfAny(bases) >= 0) Then
             Return "No sequence varaint was included in the sequence. Identify the variant base with the letters W, S, M, R, Y, or K"
         End If
 
@@ -82,19 +81,18 @@ Public Class Form1
         'loop through collection
         theres = ""
         withoutres = ""
-        overlapres = ""
         Result = ""
-        LengthV = Locked.Length
+        seqLength = lowerSeq.Length
 
         ' theres gathers the variant-cutting lines of all enzymes. Each enzyme's other sites
         ' collect in withoutres and reach Result only if the same enzyme also cut at the variant
-        ' (theResuLT). Otherwise they are dropped when the buffers are cleared at the end of the
+        ' (cutsVariant). Otherwise they are dropped when withoutres is cleared at the end of the
         ' pass.
         For Each theEnzyme In theEnzymes
-            theResuLT = False
+            cutsVariant = False
             tester = New System.Text.RegularExpressions.Regex(theEnzyme.thereg)
             tester2 = New System.Text.RegularExpressions.Regex(theEnzyme.thereg, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-            theMatches = tester.Matches(Locked)
+            theMatches = tester.Matches(lowerSeq)
             If theMatches.Count > 0 Then
                 For Each theMatch In theMatches
                     TheGroups = theMatch.Groups()
@@ -102,15 +100,15 @@ Public Class Form1
                     ' whole match, and this loop runs once per match.
                     For X = 0 To TheGroups.Count - 1
                         'X=1 is orginal *22Oct04 changing to X=0)
-                        inButs = Locked.Substring(TheGroups(X).Index, TheGroups(X).Length).IndexOfAny(bases)
-                        If inButs > -1 Then
+                        variantOffset = lowerSeq.Substring(TheGroups(X).Index, TheGroups(X).Length).IndexOfAny(bases)
+                        If variantOffset > -1 Then
                             ' Every pattern holds one token per site letter, so the matched text
-                            ' is as long as thesite and inButs is also the offset into thesite. An
+                            ' is as long as thesite and variantOffset is also the offset into thesite. An
                             ' "N" there means the enzyme ignores the variant position and cuts
                             ' both alleles. Such a site goes to the other-cuts list rather than
                             ' the variant list.
-                            If theEnzyme.thesite.Substring(inButs, 1).ToUpper <> "N" Then
-                                theResuLT = True
+                            If theEnzyme.thesite.Substring(variantOffset, 1).ToUpper <> "N" Then
+                                cutsVariant = True
                                 ' Draws the site above the sequence, starting at its match column.
                                 ' The line is padded to the sequence length so the tab and names
                                 ' start at the same column on every line. This relies on the
@@ -129,20 +127,20 @@ Public Class Form1
                             ' starting inside this one is never returned by it. For enzymes
                             ' flagged OverLap, every start from Index+1 up to the match's last
                             ' letter is retried on a window of the same length.
-                            evenMs = theMatch.Value.Length
-                            For Y = TheGroups(X).Index + 1 To TheGroups(X).Index + evenMs - 1
+                            matchLength = theMatch.Value.Length
+                            For Y = TheGroups(X).Index + 1 To TheGroups(X).Index + matchLength - 1
                                 ' Stops before a window would run past the end of the sequence,
                                 ' keeping Substring in range. Example: 20 letters and a 6-letter
                                 ' match at 12 give Y of 13 and 14 only; at Y = 15 the loop exits
                                 ' because 15 > 20 - 6.
-                                If Y > LengthV - evenMs Then Exit For
+                                If Y > seqLength - matchLength Then Exit For
                                 ' The patterns are fixed length, so a match inside a window of
-                                ' exactly evenMs letters must span the whole window.
-                                If tester2.Matches(Locked.Substring(Y, evenMs)).Count > 0 Then
-                                    inButs = Locked.Substring(Y, evenMs).IndexOfAny(bases)
-                                    If inButs > -1 Then
-                                        If theEnzyme.thesite.Substring(inButs, 1).ToUpper <> "N" Then
-                                            theResuLT = True
+                                ' exactly matchLength letters must span the whole window.
+                                If tester2.Matches(lowerSeq.Substring(Y, matchLength)).Count > 0 Then
+                                    variantOffset = lowerSeq.Substring(Y, matchLength).IndexOfAny(bases)
+                                    If variantOffset > -1 Then
+                                        If theEnzyme.thesite.Substring(variantOffset, 1).ToUpper <> "N" Then
+                                            cutsVariant = True
                                             theres &= (Space(Y) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                         Else
                                             withoutres &= (Space(Y) + theEnzyme.thesite).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
@@ -164,16 +162,16 @@ Public Class Form1
                 tester = New System.Text.RegularExpressions.Regex(theEnzyme.thereg2)
                 tester2 = New System.Text.RegularExpressions.Regex(theEnzyme.thereg2, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                 'Loop through sequence 
-                theMatches = tester.Matches(Locked)
+                theMatches = tester.Matches(lowerSeq)
                 If theMatches.Count > 0 Then
                     For Each theMatch In theMatches
                         TheGroups = theMatch.Groups()
                         For X = 0 To TheGroups.Count - 1
                             'X=1 is orginal *22Oct04 changing to X=0)
-                            inButs = Locked.Substring(TheGroups(X).Index, TheGroups(X).Length).IndexOfAny(bases)
-                            If inButs > -1 Then
-                                If theEnzyme.thesite2.Substring(inButs, 1).ToUpper <> "N" Then
-                                    theResuLT = True
+                            variantOffset = lowerSeq.Substring(TheGroups(X).Index, TheGroups(X).Length).IndexOfAny(bases)
+                            If variantOffset > -1 Then
+                                If theEnzyme.thesite2.Substring(variantOffset, 1).ToUpper <> "N" Then
+                                    cutsVariant = True
                                     theres &= (Space(TheGroups(X).Index) + theEnzyme.thesite2).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                 Else
                                     withoutres &= (Space(TheGroups(X).Index) + theEnzyme.thesite2).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
@@ -184,14 +182,14 @@ Public Class Form1
 
                             'Overlap look for sites that are even multiples of the sites in the sequence.
                             If theEnzyme.OverLap = True Then
-                                evenMs = theMatch.Value.Length
-                                For Y = TheGroups(X).Index + 1 To TheGroups(X).Index + evenMs - 1
-                                    If Y > LengthV - evenMs Then Exit For
-                                    If tester2.Matches(Locked.Substring(Y, evenMs)).Count > 0 Then
-                                        inButs = Locked.Substring(Y, evenMs).IndexOfAny(bases)
-                                        If inButs > -1 Then
-                                            If theEnzyme.thesite2.Substring(inButs, 1).ToUpper <> "N" Then
-                                                theResuLT = True
+                                matchLength = theMatch.Value.Length
+                                For Y = TheGroups(X).Index + 1 To TheGroups(X).Index + matchLength - 1
+                                    If Y > seqLength - matchLength Then Exit For
+                                    If tester2.Matches(lowerSeq.Substring(Y, matchLength)).Count > 0 Then
+                                        variantOffset = lowerSeq.Substring(Y, matchLength).IndexOfAny(bases)
+                                        If variantOffset > -1 Then
+                                            If theEnzyme.thesite2.Substring(variantOffset, 1).ToUpper <> "N" Then
+                                                cutsVariant = True
                                                 theres &= (Space(Y) + theEnzyme.thesite2).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
                                             Else
                                                 withoutres &= (Space(Y) + theEnzyme.thesite2).PadRight(seq.Length) & vbTab & theEnzyme.thenames & vbCrLf
@@ -208,12 +206,11 @@ Public Class Form1
             End If
             ' Other sites are kept only for enzymes that cut the variant; sites of enzymes that
             ' never touch it are not shown.
-            If theResuLT = True Then
-                Result = Result & withoutres & overlapres
+            If cutsVariant = True Then
+                Result = Result & withoutres
             End If
             ' Cleared for every enzyme so one enzyme's other sites never carry into the next one's
             ' list.
-            overlapres = ""
             withoutres = ""
         Next
 
