@@ -30,18 +30,14 @@ Public Class Form1
     ''' cannot match digits. Empty or letter-free input returns "".
     ''' </summary>
     Public Function CleanUp(ByVal Formatted As String) As String
-        Dim TheS() As Char = Formatted.ToCharArray
-        Dim tempS() As String
+        Dim chars() As Char = Formatted.ToCharArray
         Dim i As Integer
 
-        For i = 0 To TheS.GetUpperBound(0)
-            If Not Char.IsLetter(TheS(i)) Then TheS(i) = " "c
+        For i = 0 To chars.GetUpperBound(0)
+            If Not Char.IsLetter(chars(i)) Then chars(i) = " "c
         Next
-        ReDim tempS(0)
-        tempS(0) = New String(TheS)
-        Dim fin As String = String.Concat(tempS)
         ' Every non-letter was turned into a space above, so removing spaces leaves letters only.
-        Return fin.Replace(" ", "")
+        Return New String(chars).Replace(" ", "")
     End Function
 
     Public Function test(ByVal seq As String) As String
