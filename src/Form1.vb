@@ -613,7 +613,6 @@ Public Class Form1
         ''' overload and stays False.
         ''' </summary>
         Friend Sub New(ByVal siteSequence As String, ByVal Aname As String)
-            Dim degens() As Char = {"b"c, "d"c, "h"c, "v"c, "n"c}
             Dim inverted As String
             Dim i As Integer
             site = siteSequence
@@ -641,7 +640,6 @@ Public Class Form1
         ''' must hold at least three tab-separated fields, or temp(1) or temp(2) is out of range.
         ''' </summary>
         Friend Sub New(ByVal Line As String, ByVal overlapping As Boolean)
-            Dim degens() As Char = {"b"c, "d"c, "h"c, "v"c}
             Dim inverted As String
             Dim temp() As String
             Dim i As Integer
