@@ -27,7 +27,7 @@ Partial Class Form1
         Me.txtSeq = New System.Windows.Forms.TextBox
         Me.btnSubmit = New System.Windows.Forms.Button
         Me.btnTestdata1 = New System.Windows.Forms.Button
-        Me.btnDatatest2 = New System.Windows.Forms.Button
+        Me.btnTestdata2 = New System.Windows.Forms.Button
         Me.btnClear = New System.Windows.Forms.Button
         Me.txtresult = New System.Windows.Forms.TextBox
         Me.SuspendLayout()
@@ -92,13 +92,13 @@ Partial Class Form1
         Me.btnTestdata1.TabIndex = 3
         Me.btnTestdata1.Text = "Test data 1"
         '
-        'btnDatatest2
+        'btnTestdata2
         '
-        Me.btnDatatest2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnDatatest2.Location = New System.Drawing.Point(360, 352)
-        Me.btnDatatest2.Name = "btnDatatest2"
-        Me.btnDatatest2.TabIndex = 4
-        Me.btnDatatest2.Text = "Test data 2"
+        Me.btnTestdata2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnTestdata2.Location = New System.Drawing.Point(360, 352)
+        Me.btnTestdata2.Name = "btnTestdata2"
+        Me.btnTestdata2.TabIndex = 4
+        Me.btnTestdata2.Text = "Test data 2"
         '
         'btnClear
         '
@@ -126,7 +126,7 @@ Partial Class Form1
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(525, 385)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.txtresult, Me.btnClear, Me.btnDatatest2, Me.btnTestdata1, Me.btnSubmit, Me.txtSeq, Me.Label1})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.txtresult, Me.btnClear, Me.btnTestdata2, Me.btnTestdata1, Me.btnSubmit, Me.txtSeq, Me.Label1})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Menu = Me.MainMenu1
         Me.MinimumSize = New System.Drawing.Size(533, 419)
@@ -143,7 +143,7 @@ Partial Class Form1
     Friend WithEvents miAbout As System.Windows.Forms.MenuItem
     Friend WithEvents miInstructions As System.Windows.Forms.MenuItem
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents btnDatatest2 As System.Windows.Forms.Button
+    Friend WithEvents btnTestdata2 As System.Windows.Forms.Button
     Friend WithEvents txtSeq As System.Windows.Forms.TextBox
     Friend WithEvents btnSubmit As System.Windows.Forms.Button
     Friend WithEvents btnTestdata1 As System.Windows.Forms.Button

@@ -524,7 +524,7 @@ Public Class Form1
         txtSeq.Text = "acgtgcaccgtcatgacgacgaaYtcgcatgatcgactgactg "
     End Sub
 
-    Private Sub btnDatatest2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDatatest2.Click
+    Private Sub btnTestdata2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestdata2.Click
         txtresult.Text = ""
         ' S is the variant letter, inside one of two overlapping sites of the same enzyme.
         txtSeq.Text = "agaaggactgactctStatcgcgagagcggagctccaagcccggcag"

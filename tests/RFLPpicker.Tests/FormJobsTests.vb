@@ -72,7 +72,7 @@ Public Class FormJobsTests
                      Assert.Equal("", form.txtresult.Text)
 
                      form.txtresult.Text = "old"
-                     form.btnDatatest2.PerformClick()
+                     form.btnTestdata2.PerformClick()
                      Assert.Equal("agaaggactgactctStatcgcgagagcggagctccaagcccggcag", form.txtSeq.Text)
                      Assert.Equal("", form.txtresult.Text)
 
@@ -135,7 +135,7 @@ Public Class FormJobsTests
                      Assert.Contains(SiteLine(4, "GGAGNNNNNGT", 19, "BsaXI (f)"), VariantPart(result))
                      Assert.Contains(SiteLine(0, "GGAGNNNNNGT", 19, "BsaXI (f)"), OtherPart(result))
 
-                     form.btnDatatest2.PerformClick()
+                     form.btnTestdata2.PerformClick()
                      form.btnSubmit.PerformClick()
                      result = form.txtresult.Text
                      Assert.Contains(SiteLine(5, "GAYNNNNNVTC", 47, "Check - Hin4I (f)"), VariantPart(result))
